@@ -400,11 +400,11 @@ Public Class Survey_FrontEndUserControl
     End Sub
 
     Protected Sub getAnswersMarkets(ByVal firstyear As Integer, ByVal secondyear As Integer, ByVal thirdyear As Integer, ByVal fourthyear As Integer, ByVal fithyear As Integer, ByVal q_id As Integer)
-        Dim FirstYearData As System.Data.DataTable = getSQLData("SELECT result FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, firstyear)
-        Dim SecondYearData As System.Data.DataTable = getSQLData("SELECT result FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, secondyear)
-        Dim ThirdYearData As System.Data.DataTable = getSQLData("SELECT result FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, thirdyear)
-        Dim FourthYearData As System.Data.DataTable = getSQLData("SELECT result FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fourthyear)
-        Dim FithYearData As System.Data.DataTable = getSQLData("SELECT result FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fithyear)
+        Dim FirstYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, firstyear)
+        Dim SecondYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, secondyear)
+        Dim ThirdYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, thirdyear)
+        Dim FourthYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fourthyear)
+        Dim FithYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fithyear)
 
         If FirstYearData.Rows.Count > 0 Then
             For i As Integer = 0 To FirstYearData.Rows.Count - 1
@@ -563,13 +563,13 @@ Public Class Survey_FrontEndUserControl
 
     'Administrator Stuff
     Protected Function getSQLData(ByVal query As String) As System.Data.DataTable
-        Dim Connectionstring As String = "Data Source=dbhost.example\POWERPIVOT;Initial Catalog=marketsurvey;Integrated Security=SSPI;"
-        Dim Connection As New SqlConnection(Connectionstring)
-        Dim command As SqlCommand = New SqlCommand(query, Connection)
+        Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
+        Dim Connection As New MySqlConnection(Connectionstring)
+        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
         Connection.Open()
         ' With CloseConnection, the connection closes when the reader does. The whole result is
         ' copied into the DataTable before returning.
-        Dim reader As SqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
         Dim rsdoc As New DataTable()
         rsdoc.Load(reader)
         Connection.Close()
@@ -578,14 +578,14 @@ Public Class Survey_FrontEndUserControl
     End Function
 
     Protected Function getSQLData(ByVal query As String, ByVal ParamArray values() As Object) As System.Data.DataTable
-        Dim Connectionstring As String = "Data Source=dbhost.example\POWERPIVOT;Initial Catalog=marketsurvey;Integrated Security=SSPI;"
-        Dim Connection As New SqlConnection(Connectionstring)
-        Dim command As SqlCommand = New SqlCommand(query, Connection)
+        Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
+        Dim Connection As New MySqlConnection(Connectionstring)
+        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
         For i As Integer = 0 To values.Length - 1
             command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
         Next
         Connection.Open()
-        Dim reader As SqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
         Dim rsdoc As New DataTable()
         rsdoc.Load(reader)
         Connection.Close()
@@ -594,18 +594,18 @@ Public Class Survey_FrontEndUserControl
     End Function
 
     Protected Sub SaveEditSQLData(ByVal query As String)
-        Dim Connectionstring As String = "Data Source=dbhost.example\POWERPIVOT;Initial Catalog=marketsurvey;Integrated Security=SSPI;"
-        Dim Connection As New SqlConnection(Connectionstring)
-        Dim command As SqlCommand = New SqlCommand(query, Connection)
+        Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
+        Dim Connection As New MySqlConnection(Connectionstring)
+        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
         Connection.Open()
         command.ExecuteNonQuery()
         Connection.Close()
     End Sub
 
     Protected Sub SaveEditSQLData(ByVal query As String, ByVal ParamArray values() As Object)
-        Dim Connectionstring As String = "Data Source=dbhost.example\POWERPIVOT;Initial Catalog=marketsurvey;Integrated Security=SSPI;"
-        Dim Connection As New SqlConnection(Connectionstring)
-        Dim command As SqlCommand = New SqlCommand(query, Connection)
+        Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
+        Dim Connection As New MySqlConnection(Connectionstring)
+        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
         For i As Integer = 0 To values.Length - 1
             command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
         Next
