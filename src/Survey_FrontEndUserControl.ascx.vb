@@ -145,6 +145,11 @@ Public Class Survey_FrontEndUserControl
                             cc_topicheadline.Text = topic_navigation_cc.Items(0).Text
                         End If
                 End Select
+            ElseIf db = "generalmarket" AndAlso topic_navigation_gm.SelectedItem IsNot Nothing Then
+                ' The year inputs exist only in the request that built them, so on a postback the
+                ' selected question's inputs are built again before the click is handled, and the
+                ' posted entries reach them.
+                getQuestionGM(CInt(topic_navigation_gm.SelectedItem.Value.Split("#")(1)))
             End If
         End If
     End Sub
@@ -166,9 +171,18 @@ Public Class Survey_FrontEndUserControl
         Dim db As String = ""
         If Not Request.Params("db") Is Nothing Then
             db = Request.Params("db").ToString()
+        Else : db = "generalmarket"
         End If
 
         Select Case db
+            Case "generalmarket"
+                fillTopicsGM()
+                If topic_navigation_gm.Items(0).Items.Count > 0 Then
+                    getQuestionGM(CInt(topic_navigation_gm.Items(0).Items(0).Value.Split("#")(1)))
+                    topic_navigation_gm.Items(0).Items(0).Selected = True
+                    topic_navigation_gm.Items(0).Expanded = True
+                End If
+
             Case "markets"
                 fillTopicsMarkets()
                 If topic_navigation_market.Items(0).Items.Count > 0 Then
@@ -297,6 +311,9 @@ Public Class Survey_FrontEndUserControl
             ' These inputs are rebuilt for each question, so view state is turned off for them.
             drop.EnableViewState = False
             drop2.EnableViewState = False
+            ' Fixed names let the inputs rebuilt on a postback receive the posted entries.
+            drop.ID = "gm_year1_input"
+            drop2.ID = "gm_year2_input"
             ' Options are separated by "#", and each option's text is also its value. For example,
             ' "Yes#No" gives two items. An empty field gives a single empty item, because
             ' splitting an empty string returns one element.
@@ -313,6 +330,8 @@ Public Class Survey_FrontEndUserControl
             txt2.Skin = "Telerik"
             txt1.EnableViewState = False
             txt2.EnableViewState = False
+            txt1.ID = "gm_year1_input"
+            txt2.ID = "gm_year2_input"
             ph_gm_year1.Controls.Add(txt1)
             ph_gm_year2.Controls.Add(txt2)
         End If
@@ -527,8 +546,8 @@ Public Class Survey_FrontEndUserControl
 
 
     ''' <summary>
-    ''' Clicking a topic heading, rather than a question, opens its first question. A topic with no
-    ''' questions would fail on Items(0).
+    ''' Clicking a topic heading opens its first question, clicking a question opens that question.
+    ''' A topic with no questions would fail on Items(0).
     ''' </summary>
     Protected Sub topic_navigation_gm_ItemClick(ByVal sender As Object, ByVal e As Telerik.Web.UI.RadPanelBarEventArgs) Handles topic_navigation_gm.ItemClick
         ' An item owned directly by the panel bar is a topic, and an item owned by another item is
@@ -537,6 +556,8 @@ Public Class Survey_FrontEndUserControl
             e.Item.Expanded = True
             e.Item.Items(0).Selected = True
             getQuestionGM(CInt(e.Item.Items(0).Value.Split("#")(1)))
+        Else
+            getQuestionGM(CInt(e.Item.Value.Split("#")(1)))
         End If
     End Sub
 
