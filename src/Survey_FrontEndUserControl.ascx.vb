@@ -425,6 +425,11 @@ Public Class Survey_FrontEndUserControl
         Dim FourthYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fourthyear)
         Dim FithYearData As System.Data.DataTable = getSQLData("SELECT result, datatype FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2", q_id, versions.SelectedItem.Text, fithyear)
 
+        ' Boxes of a year without a stored row are emptied, so no answer of the previous question stays.
+        For Each box As RadTextBox In {market_txt_year2_value, market_txt_year2_unit, market_txt_year3_value, market_txt_year3_unit, market_txt_year4_value, market_txt_year4_unit, market_txt_year5_value, market_txt_year5_unit, market_txt_year6_value, market_txt_year6_unit}
+            box.Text = ""
+        Next
+
         If FirstYearData.Rows.Count > 0 Then
             For i As Integer = 0 To FirstYearData.Rows.Count - 1
                 If FirstYearData.Rows(i)("datatype").ToString() = "Number" Then
@@ -536,7 +541,36 @@ Public Class Survey_FrontEndUserControl
 
     '### Markets - Save routine
     Protected Sub market_save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles market_save.Click
+        ' This is the inverse of getAnswersMarkets. A question must be selected, and its parent item
+        ' is the topic. In year columns 2 to 6 the unit box is the row with datatype "Number" and
+        ' the value box the row with datatype "Value"; the year is parsed from the column's label.
+        Dim selected_question As RadPanelItem = topic_navigation_market.SelectedItem
+        Dim selected_topic As RadPanelItem = CType(selected_question.Parent, RadPanelItem)
+        Dim years() As Label = {market_year2, market_year3, market_year4, market_year5, market_year6}
+        Dim units() As RadTextBox = {market_txt_year2_unit, market_txt_year3_unit, market_txt_year4_unit, market_txt_year5_unit, market_txt_year6_unit}
+        Dim values() As RadTextBox = {market_txt_year2_value, market_txt_year3_value, market_txt_year4_value, market_txt_year5_value, market_txt_year6_value}
 
+        For i As Integer = 0 To years.Length - 1
+            saveAnswerMarkets(selected_topic, selected_question, CInt(years(i).Text.Split(" ")(1)), "Number", units(i).Text)
+            saveAnswerMarkets(selected_topic, selected_question, CInt(years(i).Text.Split(" ")(1)), "Value", values(i).Text)
+        Next
+    End Sub
+
+    Protected Sub saveAnswerMarkets(ByVal topic As RadPanelItem, ByVal question As RadPanelItem, ByVal year As Integer, ByVal datatype As String, ByVal ergebnis As String)
+        ' As in the GM save, an existing row with a blank box is deleted, an existing row with text
+        ' is updated, a missing row with text is inserted and a missing row with a blank box writes
+        ' nothing.
+        Dim q_id As Integer = CInt(question.Value.Split("#")(1))
+        Dim AnswerData As System.Data.DataTable = getSQLData("SELECT id FROM market_survey_work WHERE question_id = @p0 AND assigned_version = @p1 AND year = @p2 AND datatype = @p3", q_id, versions.SelectedItem.Text, year, datatype)
+
+        If AnswerData.Rows.Count > 0 Then
+            If ergebnis.Trim() = "" Then
+                SaveEditSQLData("DELETE FROM market_survey_work WHERE id = @p0", AnswerData.Rows(0)("id"))
+            Else : SaveEditSQLData("UPDATE market_survey_work SET result = @p0 WHERE id = @p1", ergebnis, AnswerData.Rows(0)("id"))
+            End If
+        ElseIf Not ergebnis.Trim() = "" Then
+            SaveEditSQLData("INSERT INTO market_survey_work (assigned_version, region, subregion, country, topic, topic_id, question, question_id, year, datatype, result) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)", versions.SelectedItem.Text, p_Region, p_Subregion, p_CountryFull, topic.Text, topic.Value.Split("#")(1), question.Text, q_id, year, datatype, ergebnis)
+        End If
     End Sub
 
     '### CC - Save routine
