@@ -551,8 +551,9 @@ Public Class Survey_FrontEndUserControl
         Dim values() As RadTextBox = {market_txt_year2_value, market_txt_year3_value, market_txt_year4_value, market_txt_year5_value, market_txt_year6_value}
 
         For i As Integer = 0 To years.Length - 1
-            saveAnswerMarkets(selected_topic, selected_question, CInt(years(i).Text.Split(" ")(1)), "Number", units(i).Text)
-            saveAnswerMarkets(selected_topic, selected_question, CInt(years(i).Text.Split(" ")(1)), "Value", values(i).Text)
+            Dim year As Integer = CInt(years(i).Text.Split(" ")(1))
+            saveAnswerMarkets(selected_topic, selected_question, year, "Number", units(i).Text)
+            saveAnswerMarkets(selected_topic, selected_question, year, "Value", values(i).Text)
         Next
     End Sub
 
