@@ -609,6 +609,7 @@ Public Class Survey_FrontEndUserControl
             market_questionheadline.Text = e.Item.Text
             market_questionheadline.Visible = True
             market_questiondescription.Visible = True
+            getQuestionMarkets(CInt(e.Item.Value.Split("#")(1)))
         End If
     End Sub
 

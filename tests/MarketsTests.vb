@@ -3,13 +3,21 @@ Public Class MarketsTests
     Inherits SurveyTest
 
     <Fact>
-    Public Sub MarketTopicAndQuestionClicksSetTheHeadlines()
+    Public Sub MarketTopicAndQuestionClicksOpenTheClickedQuestionWithItsOwnAnswers()
         Dim page As SitePage = SitePage.Open("default.aspx?db=markets").Click("Prices")
         Assert.Equal("Prices", page.Text("market_topicheadline"))
         Assert.Null(page.Text("market_questionheadline"))
         page = page.Click("Vehicle parc")
         Assert.Equal("Market volume", page.Text("market_topicheadline"))
         Assert.Equal("Vehicle parc", page.Text("market_questionheadline"))
+        Assert.Equal("Cars on the road at year end.", page.Text("market_questiondescription"))
+        Assert.Equal({"", "", "", ""}, {page.Entry("market_txt_year2_value"), page.Entry("market_txt_year2_unit"), page.Entry("market_txt_year3_value"), page.Entry("market_txt_year3_unit")})
+        ' A save stores the clicked question's own entries, and nothing of the question shown before.
+        page = page.Save("market_save", Changes("market_txt_year2_value", "47.7"))
+        Assert.Equal({New Object() {2011, "Value", "47.7"}}, Rows("SELECT year, datatype, result FROM market_survey_work WHERE question_id = 2"))
+        page = page.Click("New registrations")
+        Assert.Equal("Cars registered for the first time.", page.Text("market_questiondescription"))
+        Assert.Equal({"88.5", "3173634"}, {page.Entry("market_txt_year2_value"), page.Entry("market_txt_year2_unit")})
     End Sub
 
     <Fact>
