@@ -11,7 +11,7 @@
 <asp:Label ID="market_currency" runat="server" />
 <telerik:RadComboBox ID="versions" runat="server" />
 <asp:Panel ID="panel1" runat="server">
-    <telerik:RadTabStrip ID="sheet_navigation" runat="server" SelectedIndex="0" />
+    <telerik:RadTabStrip ID="sheet_navigation" runat="server" />
     <telerik:RadMultiPage ID="page_gm" runat="server">
         <telerik:RadPageView ID="RadPageView1" runat="server">
             <telerik:RadSplitter ID="SplitterContainer" runat="server">

@@ -203,21 +203,28 @@ Public Class Survey_FrontEndUserControl
     '### Manage Navigation
     Protected Sub fillVersions()
         ' Only versions flagged 'true' are listed, newest id first, with the version text as the
-        ' item text and the id as its value.
+        ' item text and the id as its value. The list is refilled on every load, so the version
+        ' the user picked is selected again.
         Dim VersionData As System.Data.DataTable = getSQLData("SELECT id, version FROM versions WHERE active = 'true' ORDER BY id DESC")
+        Dim selected As Integer = versions.SelectedIndex
         versions.Items.Clear()
         For k As Integer = 0 To VersionData.Rows.Count - 1
             versions.Items.Add(New RadComboBoxItem(VersionData.Rows(k)("version").ToString(), VersionData.Rows(k)("id").ToString()))
         Next
+        versions.SelectedIndex = selected
     End Sub
 
     Protected Sub fillSheets(ByVal db As String)
         ' Tab values are sheet ids, and the topic queries filter on sheet = SelectedTab.Value.
+        ' The tabs are rebuilt on every load, so the selected tab is selected again, and the first
+        ' tab on the first request.
         Dim SheetData As System.Data.DataTable = getSQLData("SELECT id, sheet FROM sheet_base WHERE assigned_version = @p0 AND db = @p1 ORDER BY sortorder", versions.SelectedItem.Text, db)
+        Dim selected As Integer = sheet_navigation.SelectedIndex
         sheet_navigation.Tabs.Clear()
         For k As Integer = 0 To SheetData.Rows.Count - 1
             sheet_navigation.Tabs.Add(New RadTab(SheetData.Rows(k)("sheet").ToString(), SheetData.Rows(k)("id").ToString()))
         Next
+        sheet_navigation.SelectedIndex = Math.Max(selected, 0)
     End Sub
 
     Protected Sub fillTopicsGM()

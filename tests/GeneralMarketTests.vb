@@ -39,6 +39,11 @@ Public Class GeneralMarketTests
         Assert.Equal("Import rules", page.Text("gm_topicheadline"))
         Assert.Equal("Import duty on vehicles (%)", page.Text("gm_questionheadline"))
         Assert.Equal("", page.Entry("gm_year1_input"))
+        ' The tab, and a version picked before a click, stay selected on the postbacks that follow.
+        Assert.Equal("Regulation", page.Click("Type approval required?").Selected("sheet_navigation"))
+        page = SitePage.Open().Post(SitePage.Prefix & "sheet_navigation", "0", Changes("versions", "1"))
+        Assert.Equal("MST 2010", page.Entry("versions"))
+        Assert.Equal({"Economy 2010", "GDP growth 2010 (%)"}, page.Items("topic_navigation_gm"))
     End Sub
 
     <Fact>

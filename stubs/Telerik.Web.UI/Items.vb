@@ -21,6 +21,9 @@ Public Class ControlItemCollection(Of T As ControlItem)
 
     Private ReadOnly _owner As Object
 
+    ''' <summary>Raised when the items are cleared, so the owner drops its selection with them.</summary>
+    Friend Event Cleared()
+
     Public Sub New(owner As Object)
         _owner = owner
     End Sub
@@ -37,6 +40,7 @@ Public Class ControlItemCollection(Of T As ControlItem)
             item.OwnerObject = Nothing
         Next
         MyBase.ClearItems()
+        RaiseEvent Cleared()
     End Sub
 
     Public Function FindItemByText(text As String) As T

@@ -79,7 +79,7 @@ Public Class RadComboBoxItem
     End Property
 End Class
 
-''' <summary>A drop-down list. The selected index is kept across Items.Clear and from the post.</summary>
+''' <summary>A drop-down list. The selected index comes from the post; clearing the items clears it.</summary>
 <ParseChildren(True)>
 Public Class RadComboBox
     Inherits WebControl
@@ -90,7 +90,11 @@ Public Class RadComboBox
     <PersistenceMode(PersistenceMode.InnerProperty)>
     Public ReadOnly Property Items As New ControlItemCollection(Of RadComboBoxItem)(Me)
 
-    Friend Property SelectedIndex As Integer
+    Public Sub New()
+        AddHandler Items.Cleared, Sub() SelectedIndex = -1
+    End Sub
+
+    Public Property SelectedIndex As Integer
         Get
             Return CInt(If(ViewState("SelectedIndex"), -1))
         End Get
@@ -157,7 +161,7 @@ Public Class RadTabStripEventArgs
     End Sub
 End Class
 
-''' <summary>Tabs are rebuilt by the page; the selected index is kept in view state.</summary>
+''' <summary>Tabs are rebuilt by the page; the selected index is kept in view state until the tabs are cleared.</summary>
 <ParseChildren(True)>
 Public Class RadTabStrip
     Inherits WebControl
@@ -166,6 +170,10 @@ Public Class RadTabStrip
     Public Event TabClick(sender As Object, e As RadTabStripEventArgs)
 
     Public ReadOnly Property Tabs As New ControlItemCollection(Of RadTab)(Me)
+
+    Public Sub New()
+        AddHandler Tabs.Cleared, Sub() SelectedIndex = -1
+    End Sub
 
     Public Property SelectedIndex As Integer
         Get
