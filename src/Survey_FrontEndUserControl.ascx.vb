@@ -628,54 +628,54 @@ Public Class Survey_FrontEndUserControl
     'Administrator Stuff
     Protected Function getSQLData(ByVal query As String) As System.Data.DataTable
         Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
-        Dim Connection As New MySqlConnection(Connectionstring)
-        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
-        Connection.Open()
-        ' With CloseConnection, the connection closes when the reader does. The whole result is
-        ' copied into the DataTable before returning.
-        Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
-        Dim rsdoc As New DataTable()
-        rsdoc.Load(reader)
-        Connection.Close()
+        Using Connection As New MySqlConnection(Connectionstring)
+            Dim command As MySqlCommand = New MySqlCommand(query, Connection)
+            Connection.Open()
+            ' With CloseConnection, the connection closes when the reader does. The whole result is
+            ' copied into the DataTable before returning.
+            Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+            Dim rsdoc As New DataTable()
+            rsdoc.Load(reader)
 
-        Return rsdoc
+            Return rsdoc
+        End Using
     End Function
 
     Protected Function getSQLData(ByVal query As String, ByVal ParamArray values() As Object) As System.Data.DataTable
         Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
-        Dim Connection As New MySqlConnection(Connectionstring)
-        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
-        For i As Integer = 0 To values.Length - 1
-            command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
-        Next
-        Connection.Open()
-        Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
-        Dim rsdoc As New DataTable()
-        rsdoc.Load(reader)
-        Connection.Close()
+        Using Connection As New MySqlConnection(Connectionstring)
+            Dim command As MySqlCommand = New MySqlCommand(query, Connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
+            Next
+            Connection.Open()
+            Dim reader As MySqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+            Dim rsdoc As New DataTable()
+            rsdoc.Load(reader)
 
-        Return rsdoc
+            Return rsdoc
+        End Using
     End Function
 
     Protected Sub SaveEditSQLData(ByVal query As String)
         Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
-        Dim Connection As New MySqlConnection(Connectionstring)
-        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
-        Connection.Open()
-        command.ExecuteNonQuery()
-        Connection.Close()
+        Using Connection As New MySqlConnection(Connectionstring)
+            Dim command As MySqlCommand = New MySqlCommand(query, Connection)
+            Connection.Open()
+            command.ExecuteNonQuery()
+        End Using
     End Sub
 
     Protected Sub SaveEditSQLData(ByVal query As String, ByVal ParamArray values() As Object)
         Dim Connectionstring As String = ConfigurationManager.ConnectionStrings("marketsurvey").ConnectionString
-        Dim Connection As New MySqlConnection(Connectionstring)
-        Dim command As MySqlCommand = New MySqlCommand(query, Connection)
-        For i As Integer = 0 To values.Length - 1
-            command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
-        Next
-        Connection.Open()
-        command.ExecuteNonQuery()
-        Connection.Close()
+        Using Connection As New MySqlConnection(Connectionstring)
+            Dim command As MySqlCommand = New MySqlCommand(query, Connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, If(values(i), ""))
+            Next
+            Connection.Open()
+            command.ExecuteNonQuery()
+        End Using
     End Sub
 
 End Class
