@@ -4,7 +4,6 @@ Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports Telerik.Web.UI
 Imports System.Data.DataTable
-Imports System.Data.SqlClient
 Imports Microsoft.SharePoint
 Imports System.ComponentModel
 Imports System.Linq
