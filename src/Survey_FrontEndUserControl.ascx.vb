@@ -67,7 +67,7 @@ Public Class Survey_FrontEndUserControl
             ' The db value comes from the query string that the menu redirects build. When it is
             ' absent, the general market page is shown.
             If Not Request.Params("db") Is Nothing Then
-                db = Request.Params("db").ToString()
+                db = Request.Params("db")
             Else : db = "generalmarket"
             End If
 
@@ -169,7 +169,7 @@ Public Class Survey_FrontEndUserControl
     Protected Sub sheet_navigation_TabClick(ByVal sender As Object, ByVal e As RadTabStripEventArgs) Handles sheet_navigation.TabClick
         Dim db As String = ""
         If Not Request.Params("db") Is Nothing Then
-            db = Request.Params("db").ToString()
+            db = Request.Params("db")
         Else : db = "generalmarket"
         End If
 
